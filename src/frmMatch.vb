@@ -73,7 +73,7 @@ Partial Public Class frmMatch
     Private Function GetAppPath() As String
         Dim sAppPath As String
         ' Match.xsd and Click.wav are looked for in the folder of the calling assembly.
-        sAppPath = Path.GetDirectoryName(System.Reflection.Assembly.GetCallingAssembly().GetName().CodeBase)
+        sAppPath = Path.GetDirectoryName(System.Reflection.Assembly.GetCallingAssembly().Location)
         Return sAppPath
     End Function
 

@@ -29,7 +29,7 @@ Public Class frmOpen
     Private Function GetAppPath() As String
         Dim strPath As String
 
-        strPath = System.IO.Path.GetDirectoryName(System.Reflection.Assembly.GetCallingAssembly().GetName().CodeBase)
+        strPath = System.IO.Path.GetDirectoryName(System.Reflection.Assembly.GetCallingAssembly().Location)
         GetAppPath = strPath
     End Function
 

@@ -24,7 +24,7 @@ Partial Public Class frmSetup
     Private Function GetAppPath() As String
         ' This is the folder the assembly was loaded from, which is where Match.xsd is
         ' expected.
-        Return System.IO.Path.GetDirectoryName(System.Reflection.Assembly.GetCallingAssembly.GetName.CodeBase)
+        Return System.IO.Path.GetDirectoryName(System.Reflection.Assembly.GetCallingAssembly.Location)
     End Function
 
 #End Region
