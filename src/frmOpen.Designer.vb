@@ -252,6 +252,7 @@ Partial Public Class frmOpen
         'frmOpen
         '
         Me.BackColor = System.Drawing.Color.Black
+        Me.ClientSize = New System.Drawing.Size(240, 320)
         Me.ControlBox = False
         Me.Controls.Add(Me.txtAppTemp)
         Me.Controls.Add(Me.txtNewFile)
