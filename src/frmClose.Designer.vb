@@ -45,6 +45,7 @@ Partial Class frmClose
         Me.Controls.Add(Me.lblClosing)
         Me.Controls.Add(Me.lblName)
         Me.Text = "Close"
+        Me.TopLevel = False
         Me.WindowState = System.Windows.Forms.FormWindowState.Maximized
 
     End Sub

@@ -297,6 +297,7 @@ Partial Public Class frmMatch
         Me.Controls.Add(Me.chkAway)
         Me.Controls.Add(Me.lblServer)
         Me.Text = "Scorecard"
+        Me.TopLevel = False
         Me.WindowState = System.Windows.Forms.FormWindowState.Maximized
     End Sub
 

@@ -137,6 +137,7 @@ Partial Public Class frmSetup
         Me.Controls.Add(Me.txtHome2)
         Me.Controls.Add(Me.txtEntry)
         Me.Text = "Setup"
+        Me.TopLevel = False
         Me.WindowState = System.Windows.Forms.FormWindowState.Maximized
     End Sub
 
