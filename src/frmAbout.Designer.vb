@@ -39,7 +39,7 @@ Partial Class frmAbout
         Me.lblProduct.Font = New System.Drawing.Font("Microsoft Sans Serif", 9.75!, System.Drawing.FontStyle.Bold)
         Me.lblProduct.ForeColor = System.Drawing.Color.White
         Me.lblProduct.Location = New System.Drawing.Point(48, 24)
-        Me.lblProduct.Size = New System.Drawing.Size(180, 16)
+        Me.lblProduct.Size = New System.Drawing.Size(180, 20)
         Me.lblProduct.Text = "Table Tennis Scorecard"
         '
         'lblVersion
@@ -54,7 +54,7 @@ Partial Class frmAbout
         Me.lblCompany.Font = New System.Drawing.Font("Microsoft Sans Serif", 9.75!, System.Drawing.FontStyle.Underline)
         Me.lblCompany.ForeColor = System.Drawing.Color.Yellow
         Me.lblCompany.Location = New System.Drawing.Point(12, 104)
-        Me.lblCompany.Size = New System.Drawing.Size(180, 16)
+        Me.lblCompany.Size = New System.Drawing.Size(180, 20)
         Me.lblCompany.Text = "www.vendor.example"
         '
         'lblCopyright

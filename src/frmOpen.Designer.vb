@@ -82,7 +82,7 @@ Partial Public Class frmOpen
         Me.lblCompany.Font = New System.Drawing.Font("Microsoft Sans Serif", 9.75!, CType((System.Drawing.FontStyle.Bold Or System.Drawing.FontStyle.Underline), System.Drawing.FontStyle))
         Me.lblCompany.ForeColor = System.Drawing.Color.Yellow
         Me.lblCompany.Location = New System.Drawing.Point(4, 128)
-        Me.lblCompany.Size = New System.Drawing.Size(232, 16)
+        Me.lblCompany.Size = New System.Drawing.Size(232, 20)
         Me.lblCompany.Text = "www.pingpong-apps.example"
         Me.lblCompany.TextAlign = System.Drawing.ContentAlignment.TopCenter
         '

@@ -106,11 +106,11 @@ Partial Public Class frmSetup
         Me.cmdBack.Enabled = False
         Me.cmdBack.Font = New System.Drawing.Font("Microsoft Sans Serif", 8.25!, System.Drawing.FontStyle.Regular)
         Me.cmdBack.Location = New System.Drawing.Point(112, 160)
-        Me.cmdBack.Size = New System.Drawing.Size(56, 20)
+        Me.cmdBack.Size = New System.Drawing.Size(56, 24)
         Me.cmdBack.Text = "< Back"
         Me.cmdNext.Font = New System.Drawing.Font("Microsoft Sans Serif", 8.25!, System.Drawing.FontStyle.Regular)
         Me.cmdNext.Location = New System.Drawing.Point(176, 160)
-        Me.cmdNext.Size = New System.Drawing.Size(56, 20)
+        Me.cmdNext.Size = New System.Drawing.Size(56, 24)
         Me.cmdNext.Text = "Next >"
         Me.lblWizard.Font = New System.Drawing.Font("Microsoft Sans Serif", 9.0!, System.Drawing.FontStyle.Bold)
         Me.lblWizard.ForeColor = System.Drawing.Color.Navy
