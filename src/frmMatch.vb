@@ -78,6 +78,9 @@ Partial Public Class frmMatch
     End Function
 
     Private Sub frmMatch_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
+        ' A match begun from the wizard is created while the wizard's dialog is open, which left it
+        ' disabled.
+        Me.Enabled = True
         ReadFile()
         PopulateMatchDetails()
 
