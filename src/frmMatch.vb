@@ -376,13 +376,13 @@ L0:
         MessageBox.Show("Time Format Error", "Time", MessageBoxButtons.OK, MessageBoxIcon.Exclamation, MessageBoxDefaultButton.Button1)
     End Function
 
-    Private Sub chkHome_CheckStateChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles chkHome.CheckStateChanged
+    Private Sub chkHome_CheckStateChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles chkHome.CheckedChanged
         If bLoaded = True Then
             CheckServer()
         End If
     End Sub
 
-    Private Sub chkAway_CheckStateChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles chkAway.CheckStateChanged
+    Private Sub chkAway_CheckStateChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles chkAway.CheckedChanged
         If bLoaded = True Then
             CheckServer()
         End If
@@ -425,7 +425,7 @@ L0:
     End Sub
 
     ''' <summary>
-    ''' Each checkbox change raises CheckStateChanged and, once bLoaded is set, CheckServer. The
+    ''' Each checkbox change raises CheckedChanged and, once bLoaded is set, CheckServer. The
     ''' box being ticked is set before the other is cleared, so the last CheckServer call sees
     ''' only the new server ticked and sService ends up as it was.
     ''' </summary>
