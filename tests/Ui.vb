@@ -61,6 +61,8 @@ Module Ui
         Return parent.Controls.Cast(Of Control).SelectMany(Function(c) If(TypeOf c Is T, {DirectCast(c, T)}, Find(Of T)(c)))
     End Function
 
+    Private answering As System.Windows.Forms.Timer
+
     ''' <summary>
     ''' Answers the dialogs that open from now on, in order: a button's text for a message box, a
     ''' path for a file dialog. Returns what they showed: the message, or "file" for a file dialog.
@@ -69,8 +71,9 @@ Module Ui
         Dim seen As New List(Of String)
         Dim queue As New Queue(Of String)(answers)
         Dim handled As New HashSet(Of Form)
-        Dim watch As New System.Windows.Forms.Timer With {.Interval = 50, .Enabled = True}
-        AddHandler watch.Tick,
+        If answering IsNot Nothing Then answering.Dispose()
+        answering = New System.Windows.Forms.Timer With {.Interval = 50, .Enabled = True}
+        AddHandler answering.Tick,
             Sub()
                 For Each f As Form In Application.OpenForms.Cast(Of Form).ToArray()
                     Dim kind As String = f.GetType().Name
@@ -79,7 +82,9 @@ Module Ui
                     Dim reply As String = If(queue.Count > 0, queue.Dequeue(), "OK")
                     If kind = "MessageBoxForm" Then
                         seen.Add(CStr(Field(f, "msgbox_text")))
-                        Find(Of Button)(f).First(Function(b) b.Text.Replace("&", "") = reply).PerformClick()
+                        Dim buttons = Find(Of Button)(f).ToList()
+                        Dim pick = If(buttons.FirstOrDefault(Function(b) b.Text.Replace("&", "") = reply), buttons.Last())
+                        pick.PerformClick()
                     Else
                         seen.Add("file")
                         Find(Of ComboBox)(f).First(Function(c) c.GetType() Is GetType(ComboBox) AndAlso c.DropDownStyle = ComboBoxStyle.DropDown).Text = reply
@@ -88,6 +93,39 @@ Module Ui
                 Next
             End Sub
         Return seen
+    End Function
+
+    ''' <summary>Does act once ready holds, from the message loop of a dialog that is open.</summary>
+    Sub Later(ByVal ready As Func(Of Boolean), ByVal act As Action)
+        Dim watch As New System.Windows.Forms.Timer With {.Interval = 50, .Enabled = True}
+        AddHandler watch.Tick,
+            Sub()
+                If Not ready() Then Return
+                watch.Dispose()
+                act()
+            End Sub
+    End Sub
+
+    ''' <summary>A click on a picture, as the user's tap.</summary>
+    Sub Tap(ByVal target As Control)
+        GetType(Control).GetMethod("OnClick", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(target, {EventArgs.Empty})
+    End Sub
+
+    ''' <summary>A path in the tests' own folder, holding a copy of the sample match when asked.</summary>
+    Function Temp(ByVal name As String, Optional ByVal withMatch As Boolean = False) As String
+        Dim folder = Path.Combine(Path.GetTempPath(), "tabletennis-tests")
+        Directory.CreateDirectory(folder)
+        Dim file = Path.Combine(folder, name)
+        IO.File.Delete(file)
+        If withMatch Then IO.File.Copy(Path.Combine(AppFolder, "match.tbts"), file)
+        Return file
+    End Function
+
+    Function OpenMatch(ByVal main As frmOpen, ByVal file As String) As frmMatch
+        Dim seen = Answer(file, "OK")
+        main.mnuOpenMatch.PerformClick()
+        Assert.Equal({"file", "Power: Standby Off"}, seen)
+        Return DirectCast(Field(main, "frmMatch"), frmMatch)
     End Function
 
 End Module
