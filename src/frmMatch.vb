@@ -836,6 +836,8 @@ L0:
         txtAwayMatch.Focus()
         txtAwayMatch.Text = sUndoArray(4)
         txtNote.Focus()
+        ' Mono's TextBox fails when a shorter text replaces a note selected and scrolled down.
+        txtNote.Select(0, 0)
         txtNote.Text = sUndoArray(5)
         ScrollEndNote()
         sGameScores = sUndoArray(6)
