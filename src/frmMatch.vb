@@ -532,6 +532,7 @@ L0:
         Dim iMatchTotal As Integer = CInt(Int(txtHomeMatch.Text) + Int(txtAwayMatch.Text))
 
         txtNote.Focus()
+        txtNote.Select(0, 0)
         txtNote.Text = txtNote.Text & sTime() & " Game " & CStr(iMatchTotal) & " won by " & sWinner & ", " & txtHomeGame.Text & "-" & txtAwayGame.Text & vbCrLf
         ScrollEndNote()
         If sGameScores = "" Then
@@ -543,6 +544,7 @@ L0:
 
     Private Sub MatchtoNote(ByVal sWinner As String)
         txtNote.Focus()
+        txtNote.Select(0, 0)
         txtNote.Text = txtNote.Text & sTime() & " Match won by " & sWinner & ", " & txtHomeMatch.Text & "-" & txtAwayMatch.Text & vbCrLf
         ScrollEndNote()
         MessageBox.Show("Game and Match" & vbCrLf & vbCrLf & sWinner & vbCrLf & txtHomeMatch.Text & " - " & txtAwayMatch.Text & " (" & sGameScores & ")", "Match", MessageBoxButtons.OK, MessageBoxIcon.Asterisk, MessageBoxDefaultButton.Button1)
@@ -638,6 +640,7 @@ L0:
         End If
 
         txtNote.Focus()
+        txtNote.Select(0, 0)
         ' The report heading goes above the existing note, and the earlier WritetoUndo lets it
         ' be taken back.
         txtNote.Text = "MATCH REPORT" & vbCrLf & vbCrLf & sHome & vbCrLf & sResult & vbCrLf & sAway & vbCrLf & txtHomeMatch.Text & " - " & txtAwayMatch.Text & " (" & sGameScores & ")" & vbCrLf & vbCrLf & sHeaderText(0) & sNote
@@ -647,6 +650,7 @@ L0:
         Beeper()
         WritetoUndo()
         txtNote.Focus()
+        txtNote.Select(0, 0)
         txtNote.Text = txtNote.Text & vbCrLf & "Match Duration: " & txtTime.Text & vbCrLf & vbCrLf & "END"
         ScrollEndNote()
     End Sub
@@ -836,7 +840,7 @@ L0:
         txtAwayMatch.Focus()
         txtAwayMatch.Text = sUndoArray(4)
         txtNote.Focus()
-        ' Mono's TextBox fails when a shorter text replaces a note selected and scrolled down.
+        ' Mono's TextBox fails when a new text replaces a note selected and scrolled down.
         txtNote.Select(0, 0)
         txtNote.Text = sUndoArray(5)
         ScrollEndNote()

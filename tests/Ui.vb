@@ -106,9 +106,10 @@ Module Ui
             End Sub
     End Sub
 
-    ''' <summary>A click on a picture, as the user's tap.</summary>
+    ''' <summary>A click on a picture, as the user's tap, and the messages that follow it.</summary>
     Sub Tap(ByVal target As Control)
         GetType(Control).GetMethod("OnClick", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(target, {EventArgs.Empty})
+        Application.DoEvents()
     End Sub
 
     ''' <summary>A path in the tests' own folder, holding a copy of the sample match when asked.</summary>
