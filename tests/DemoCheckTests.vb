@@ -19,8 +19,8 @@ Public Class DemoCheckTests
         OnUi(Sub()
                  Start().Dispose()
                  Dim passed = DateTime.Today.AddDays(-1)
-                 File.WriteAllText(DateFile, File.ReadAllText(DateFile).Replace(
-                     File.ReadAllText(DateFile).Split({"<Reg>", "</Reg>"}, StringSplitOptions.None)(1),
+                 Dim written = File.ReadAllText(DateFile)
+                 File.WriteAllText(DateFile, written.Replace(written.Split({"<Reg>", "</Reg>"}, StringSplitOptions.None)(1),
                      "58302" & passed.ToString("dd") & "93943" & passed.ToString("MM") & "58499" & passed.Year & "04"))
                  Dim seen = Answer("OK")
                  Dim main As New frmOpen
