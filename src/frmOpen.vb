@@ -80,6 +80,8 @@ L0:
          MessageBoxDefaultButton.Button1)
 
         Application.Exit()
+        ' As after ExpiredMessage: the window closes in its Load, with no menu for Mono to set.
+        Me.Menu = Nothing
 
     End Sub
 
@@ -252,6 +254,9 @@ L0:
 
     Private Sub ExpiredMessage()
         MessageBox.Show("Demo has expired", "Demo", MessageBoxButtons.OK, MessageBoxIcon.Exclamation, MessageBoxDefaultButton.Button1)
+        ' The program ends after this message, and Mono fails to set the menu of a window closed
+        ' in its Load.
+        Me.Menu = Nothing
     End Sub
 
     Private Sub mnuExit_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuExit.Click

@@ -24,7 +24,7 @@ Public Class DemoCheckTests
                      "58302" & passed.ToString("dd") & "93943" & passed.ToString("MM") & "58499" & passed.Year & "04"))
                  Dim seen = Answer("OK")
                  Dim main As New frmOpen
-                 ShowClosing(main)
+                 main.Show()
                  Assert.Equal({"Demo has expired"}, seen)
                  Assert.False(main.Visible)
              End Sub)
@@ -37,18 +37,10 @@ Public Class DemoCheckTests
                  File.Delete(AppTypeFile)
                  Dim seen = Answer("OK")
                  Dim main As New frmOpen
-                 ShowClosing(main)
+                 main.Show()
                  Assert.Equal({"Demo File not valid.  " & vbCrLf & "Please Re-Install."}, seen)
                  Assert.False(main.Visible)
              End Sub)
-    End Sub
-
-    ''' <summary>Mono fails to set the menu of a main window that its Load has closed.</summary>
-    Private Sub ShowClosing(ByVal main As frmOpen)
-        Try
-            main.Show()
-        Catch ex As NullReferenceException
-        End Try
     End Sub
 
 End Class
