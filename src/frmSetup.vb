@@ -676,6 +676,9 @@ error_capture:
 
                 child.txtNewFile.Text = sFile
                 child.ShowDialog()
+                ' Exiting from that window disposes this one; under Mono the first window's message
+                ' loop would then wait on with no window left, so the program ends here.
+                If Me.IsDisposed Then End
                 child = Nothing
 
             End If
