@@ -24,7 +24,7 @@ Public Class frmAbout
 
 
     Public Class Helpers
-        <DllImport("coredll.dll", CharSet:=CharSet.Ansi, SetLastError:=True, ExactSpelling:=True)> _
+        <DllImport("coredll.dll", CharSet:=CharSet.Unicode, SetLastError:=True, ExactSpelling:=True)> _
         Public Overloads Shared Function PlaySound( _
             ByVal szSound As Char(), _
             ByVal hMod As IntPtr, _
@@ -53,7 +53,7 @@ Public Class frmAbout
 
     Public Class Sound : Inherits Helpers
         Public Sub Play(ByVal strFileName As String)
-            PlaySound(CType(strFileName, Char()), _
+            PlaySound(CType(strFileName & vbNullChar, Char()), _
                IntPtr.Zero, PlaySoundFlags.SND_FILENAME)
         End Sub
     End Class

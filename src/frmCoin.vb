@@ -19,7 +19,7 @@ Public Class frmCoin
             SND_RESOURCE = &H40004
         End Enum
 
-        Declare Function PlaySound Lib "coredll.dll" ( _
+        Declare Unicode Function PlaySound Lib "coredll.dll" ( _
            ByVal szSound() As Char, _
            ByVal hMod As IntPtr, _
            ByVal flags As PlaySoundFlags) _
@@ -33,7 +33,7 @@ Public Class frmCoin
         Public Sub Play(ByVal strFileName As String)
             ' Without SND_ASYNC the call is synchronous, so the click finishes playing before the
             ' caller continues and the spin starts.
-            frmCoin.Helpers.PlaySound(strFileName, _
+            frmCoin.Helpers.PlaySound(strFileName & vbNullChar, _
                           IntPtr.Zero, _
                           frmCoin.Helpers.PlaySoundFlags.SND_FILENAME _
                           )

@@ -13,7 +13,7 @@ Partial Public Class frmGuide
         ''' <summary>
         ''' coredll.dll is the Windows CE system library that holds PlaySound.
         ''' </summary>
-        Public Declare Function PlaySound Lib "coredll.dll" (ByVal szSound As Char(), ByVal hMod As IntPtr, ByVal flags As PlaySoundFlags) As Integer
+        Public Declare Unicode Function PlaySound Lib "coredll.dll" (ByVal szSound As Char(), ByVal hMod As IntPtr, ByVal flags As PlaySoundFlags) As Integer
 
         <Flags()> _
         Enum PlaySoundFlags As Integer
@@ -39,7 +39,7 @@ Partial Public Class frmGuide
         Public Sub Play(ByVal strFileName As String)
             ' No async flag is passed, so the call waits until the sound has finished before the
             ' click handler goes on. The return value is ignored.
-            PlaySound(strFileName.ToCharArray(), IntPtr.Zero, PlaySoundFlags.SND_FILENAME)
+            PlaySound((strFileName & vbNullChar).ToCharArray(), IntPtr.Zero, PlaySoundFlags.SND_FILENAME)
         End Sub
     End Class
 

@@ -34,7 +34,7 @@ Partial Public Class frmMatch
             SND_RESOURCE = &H40004
         End Enum
 
-        Public Declare Function PlaySound Lib "coredll.dll" Alias "PlaySound" (ByVal szSound As Char(), ByVal hMod As IntPtr, ByVal flags As PlaySoundFlags) As Integer
+        Public Declare Unicode Function PlaySound Lib "coredll.dll" Alias "PlaySound" (ByVal szSound As Char(), ByVal hMod As IntPtr, ByVal flags As PlaySoundFlags) As Integer
 
     End Class
 
@@ -44,7 +44,7 @@ Partial Public Class frmMatch
         Public Sub Play(ByVal strFileName As String)
             ' Without SND_ASYNC the sound plays synchronously, so each Beeper call waits until
             ' the click has finished.
-            PlaySound(strFileName, IntPtr.Zero, PlaySoundFlags.SND_FILENAME)
+            PlaySound(strFileName & vbNullChar, IntPtr.Zero, PlaySoundFlags.SND_FILENAME)
         End Sub
 
     End Class
