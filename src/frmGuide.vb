@@ -88,9 +88,9 @@ Partial Public Class frmGuide
     Private Sub picBack_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles picBack.Click
         'Beep
         Beeper()
-        ' Stepping back from step 1 gives 0, and repeated presses go negative. No branch matches
-        ' below 1, so the screen stays blank until ticks bring the count back to 1.
+        ' Stepping back stops at step 1, also from the blank step, as no branch matches below 1.
         iCount = iCount - 1
+        If iCount < 1 Then iCount = 1
         ' Each step only turns its own controls on, so everything must be hidden first or controls
         ' from the last step stay on screen.
         MakeInvisible()
