@@ -1,6 +1,11 @@
 Partial Public Class frmMatch
 
     Protected Overloads Overrides Sub Dispose(ByVal disposing As Boolean)
+        ' The timers belong to no container, so they are released with the form here.
+        If disposing Then
+            Timer1.Dispose()
+            SaveTimer.Dispose()
+        End If
         MyBase.Dispose(disposing)
     End Sub
 

@@ -284,6 +284,7 @@ L0:
 
         If Not Check() Then Exit Sub
 
+        If frmMatch IsNot Nothing Then frmMatch.Dispose()
         frmSetup = New frmSetup
         Controls.Add(frmSetup)
 
@@ -336,6 +337,7 @@ L0:
         If dlgOpen.ShowDialog() = DialogResult.OK Then
             System.Windows.Forms.Cursor.Current = Cursors.WaitCursor
             sFile = dlgOpen.FileName
+            If frmMatch IsNot Nothing Then frmMatch.Dispose()
             frmSetup = New frmSetup
             Controls.Add(frmSetup)
             frmSetup.txtFile.Text = sFile
@@ -362,6 +364,7 @@ L0:
         If dlgOpen.ShowDialog() = DialogResult.OK Then
             System.Windows.Forms.Cursor.Current = Cursors.WaitCursor
             sFile = dlgOpen.FileName
+            If frmMatch IsNot Nothing Then frmMatch.Dispose()
             frmMatch = New frmMatch
             Controls.Add(frmMatch)
             frmMatch.txtFile.Text = sFile
