@@ -82,6 +82,7 @@ Partial Public Class frmMatch
         ' disabled.
         Me.Enabled = True
         ReadFile()
+        If txtFile.Text = "" Then Exit Sub
         PopulateMatchDetails()
 
         tempTime = txtTime.Text
@@ -115,7 +116,8 @@ Partial Public Class frmMatch
 
         Dim xsdReader As New XmlTextReader(xsdFile)
         ' The schema is read before the data so that ReadXml fills the tables and columns it
-        ' defines. Any failure goes to L0 with the invalid-file message.
+        ' defines. Any failure goes to L0, which closes the files, shows the invalid-file message
+        ' and clears txtFile, so that the main window closes the scorecard.
         dsMatch.ReadXmlSchema(xsdReader)
         xsdReader.Close()
         xsdFile.Close()
@@ -128,7 +130,10 @@ Partial Public Class frmMatch
         Exit Sub
 
 L0:
+        If xmlFile IsNot Nothing Then xmlFile.Close()
+        If xsdFile IsNot Nothing Then xsdFile.Close()
         InvalidFileMessage()
+        txtFile.Text = ""
     End Sub
 
     Private Sub PopulateMatchDetails()

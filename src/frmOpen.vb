@@ -344,6 +344,13 @@ L0:
 
             frmSetup.BringToFront()
             frmSetup.Visible = True
+            If frmSetup.txtFile.Text = "" Then
+                ' The file could not be read, so nothing is open.
+                frmSetup.Dispose()
+                sForm = "Close"
+                SetupCloseMenu()
+                Exit Sub
+            End If
 
             sForm = "Setup"
 
@@ -371,6 +378,13 @@ L0:
 
             frmMatch.BringToFront()
             frmMatch.Visible = True
+            If frmMatch.txtFile.Text = "" Then
+                ' The file could not be read, so nothing is open.
+                frmMatch.Dispose()
+                sForm = "Close"
+                SetupCloseMenu()
+                Exit Sub
+            End If
 
             sForm = "Match"
 

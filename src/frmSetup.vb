@@ -40,6 +40,7 @@ Partial Public Class frmSetup
         If txtFile.Text <> "" Then
 
             Call ReadFile()
+            If txtFile.Text = "" Then Exit Sub
             Call PopulateArray()
 
         End If
@@ -79,10 +80,13 @@ Partial Public Class frmSetup
         xtrMatch.Close()
         fsMatch.Close()
         Exit Sub
-' Any failure while opening or reading either file ends here with a message. dsMatch keeps
-' whatever had been read up to that point.
+' Any failure while opening or reading either file ends here: the files are closed, the message
+' shown and txtFile cleared, so that the main window closes the setup.
 error_capture:
+        If fsSchema IsNot Nothing Then fsSchema.Close()
+        If fsMatch IsNot Nothing Then fsMatch.Close()
         Call InvalidFileMessage()
+        txtFile.Text = ""
 
 
     End Sub

@@ -108,6 +108,11 @@ Public Class ScreenTests
                  Dim seen = Answer(file, "OK")
                  main.mnuOpenSetup.PerformClick()
                  Assert.Equal({"file", "File not valid"}, seen)
+                 Assert.False(main.mnuSave.Enabled)
+                 seen = Answer(file, "OK")
+                 main.mnuOpenMatch.PerformClick()
+                 Assert.Equal({"file", "File not valid"}, seen)
+                 Assert.False(main.mnuSave.Enabled)
              End Sub)
     End Sub
 
