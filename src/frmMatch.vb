@@ -776,8 +776,8 @@ L0:
     Private Sub WriteReportFile()
         Dim SR As StreamWriter
 
-        SR = New StreamWriter(txtReportFile.Text)
         On Error GoTo L0
+        SR = New StreamWriter(txtReportFile.Text)
 
         ' "Web" wraps the report in a minimal XHTML page with the text inside pre so its line
         ' breaks survive. Any other non-empty value writes plain text.
@@ -801,6 +801,7 @@ L0:
         MessageBox.Show("Export Successful", "Export", MessageBoxButtons.OK, MessageBoxIcon.Asterisk, MessageBoxDefaultButton.Button1)
         Exit Sub
 L0:
+        txtExport.Text = ""
         InvalidFileMessage()
     End Sub
 
