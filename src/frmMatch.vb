@@ -779,8 +779,8 @@ L0:
         On Error GoTo L0
         SR = New StreamWriter(txtReportFile.Text)
 
-        ' "Web" wraps the report in a minimal XHTML page with the text inside pre so its line
-        ' breaks survive. Any other non-empty value writes plain text.
+        ' "Web" wraps the report in a minimal XHTML page with the escaped text inside pre so its
+        ' line breaks survive. Any other non-empty value writes plain text.
         If txtExport.Text = "Web" Then
 
             Dim sBefore As String = "<!DOCTYPE html PUBLIC '\//W3C//DTD XHTML 1.0 Strict//EN'" & "'DTD/xhtml1-strict.dtd'>" & _
@@ -789,7 +789,7 @@ L0:
             Dim sAfter As String = "</pre></body></html>"
 
             SR.Write(sBefore)
-            SR.Write(txtNote.Text)
+            SR.Write(System.Net.WebUtility.HtmlEncode(txtNote.Text))
             SR.Write(sAfter)
         Else
             SR.Write(txtNote.Text)

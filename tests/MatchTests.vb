@@ -240,7 +240,7 @@ Public Class MatchTests
                  Dim seen = Answer(web, "OK")
                  main.mnuExport.PerformClick()
                  Assert.Equal({"file", "Export Successful"}, seen)
-                 Assert.EndsWith("<body><pre>" & match.txtNote.Text & "</pre></body></html>", IO.File.ReadAllText(web))
+                 Assert.EndsWith("<body><pre>1&#39;: Game 1 won by Ann, 11-0" & vbCrLf & "</pre></body></html>", IO.File.ReadAllText(web))
                  seen = Answer(Path.Combine(Path.GetTempPath(), "nowhere", "report.html"), "OK")
                  main.mnuExport.PerformClick()
                  Assert.Equal({"file", "File not valid"}, seen)
