@@ -851,14 +851,16 @@ L0:
         txtNote.Text = sUndoArray(5)
         ScrollEndNote()
         sGameScores = sUndoArray(6)
+        iServeCount = sUndoArray(7)
+        bDeuce = sUndoArray(8)
         picHomeGame.Focus()
     End Sub
 
-    Private sUndoArray(6) As String
+    Private sUndoArray(8) As String
 
     ''' <summary>
     ''' This captures what Undo restores, so it must be called before the change it guards.
-    ''' Indexes 0 to 6 here and in Undo must match.
+    ''' Indexes 0 to 8 here and in Undo must match.
     ''' </summary>
     Private Sub WritetoUndo()
         sUndoArray(0) = sService
@@ -868,6 +870,8 @@ L0:
         sUndoArray(4) = txtAwayMatch.Text
         sUndoArray(5) = txtNote.Text
         sUndoArray(6) = sGameScores
+        sUndoArray(7) = iServeCount
+        sUndoArray(8) = bDeuce
     End Sub
 
 

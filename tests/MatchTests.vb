@@ -169,6 +169,8 @@ Public Class MatchTests
                  match.ctxUndo.PerformClick()
                  Assert.Equal("1", match.txtHomeGame.Text)
                  Assert.True(match.chkHome.Checked)
+                 Score(match, "H")
+                 Assert.True(match.chkAway.Checked)
                  Tap(match.picZoomIn)
                  Tap(match.picHeader)
                  Tap(match.picHeader)
