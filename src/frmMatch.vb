@@ -764,6 +764,7 @@ L0:
         End If
         Exit Sub
 L0:
+        If write IsNot Nothing Then write.Close()
         InvalidFileMessage()
     End Sub
 

@@ -694,6 +694,7 @@ error_capture:
         'capture any errors
         Exit Sub
 error_capture:
+        If xmlTextFile IsNot Nothing Then xmlTextFile.Close()
         Call InvalidFileMessage()
 
     End Sub
