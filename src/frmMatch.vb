@@ -381,13 +381,13 @@ L0:
         MessageBox.Show("Time Format Error", "Time", MessageBoxButtons.OK, MessageBoxIcon.Exclamation, MessageBoxDefaultButton.Button1)
     End Function
 
-    Private Sub chkHome_CheckStateChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles chkHome.CheckedChanged
+    Private Sub chkHome_CheckedChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles chkHome.CheckedChanged
         If bLoaded = True Then
             CheckServer()
         End If
     End Sub
 
-    Private Sub chkAway_CheckStateChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles chkAway.CheckedChanged
+    Private Sub chkAway_CheckedChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles chkAway.CheckedChanged
         If bLoaded = True Then
             CheckServer()
         End If
