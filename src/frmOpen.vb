@@ -613,13 +613,13 @@ L0:
 
     End Sub
 
-    Private Sub mnuMatch_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuViewMatch.Click
+    Private Sub mnuViewMatch_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuViewMatch.Click
 
         frmMatch.picZoomOut.Focus()
 
     End Sub
 
-    Private Sub mnuReport_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuViewReport.Click
+    Private Sub mnuViewReport_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuViewReport.Click
         frmMatch.picZoomIn.Focus()
     End Sub
 
