@@ -478,13 +478,13 @@ L0:
     End Function
 
     Private Function SaveQuestion() As String
-        Dim result As MsgBoxResult
+        Dim result As DialogResult
 
         result = MessageBox.Show("Save Changes?", "Open", MessageBoxButtons.YesNoCancel, MessageBoxIcon.Warning, MessageBoxDefaultButton.Button1)
 
-        If result = MsgBoxResult.No Then SaveQuestion = "No"
-        If result = MsgBoxResult.Cancel Then SaveQuestion = "Cancel"
-        If result = MsgBoxResult.Yes Then SaveQuestion = "Yes"
+        If result = DialogResult.No Then SaveQuestion = "No"
+        If result = DialogResult.Cancel Then SaveQuestion = "Cancel"
+        If result = DialogResult.Yes Then SaveQuestion = "Yes"
 
     End Function
 
