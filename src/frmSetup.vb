@@ -672,7 +672,7 @@ error_capture:
         txtSave.Text = "No"
         'alert the file is saved
         If bFinished Then
-            If MessageBox.Show("File Saved" & Chr(13) & Chr(10) & "Begin Match?", "Save", MessageBoxButtons.YesNo, MessageBoxIcon.Question, MessageBoxDefaultButton.Button1) = Windows.Forms.DialogResult.Yes Then
+            If MessageBox.Show("File Saved" & vbCrLf & "Begin Match?", "Save", MessageBoxButtons.YesNo, MessageBoxIcon.Question, MessageBoxDefaultButton.Button1) = Windows.Forms.DialogResult.Yes Then
 
                 'begin the match
                 pnlInput.Enabled = False
