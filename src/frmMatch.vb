@@ -105,7 +105,7 @@ Partial Public Class frmMatch
     End Sub
 
     Private Sub ReadFile()
-        On Error GoTo L0
+        On Error GoTo error_capture
 
         xmlMatch = txtFile.Text
 
@@ -116,8 +116,8 @@ Partial Public Class frmMatch
 
         Dim xsdReader As New XmlTextReader(xsdFile)
         ' The schema is read before the data so that ReadXml fills the tables and columns it
-        ' defines. Any failure goes to L0, which closes the files, shows the invalid-file message
-        ' and clears txtFile, so that the main window closes the scorecard.
+        ' defines. Any failure goes to error_capture, which closes the files, shows the
+        ' invalid-file message and clears txtFile, so that the main window closes the scorecard.
         dsMatch.ReadXmlSchema(xsdReader)
         xsdReader.Close()
         xsdFile.Close()
@@ -129,7 +129,7 @@ Partial Public Class frmMatch
 
         Exit Sub
 
-L0:
+error_capture:
         If xmlFile IsNot Nothing Then xmlFile.Close()
         If xsdFile IsNot Nothing Then xsdFile.Close()
         InvalidFileMessage()
@@ -315,11 +315,12 @@ L0:
     End Sub
 
     Private Sub Timer1_Tick(ByVal sender As Object, ByVal e As System.EventArgs) Handles Timer1.Tick
-        On Error GoTo L0
+        On Error GoTo error_capture
 
         ' tempTime is "hh:mm:ss" and Mid is 1-based, so position 1 is hours, 4 is minutes and
         ' 7 is seconds. Each tick adds one second with carries, so "00:59:59" becomes
-        ' "01:00:00". Text that CDbl cannot read jumps to L0, which stops the clocks.
+        ' "01:00:00". Text that CDbl cannot read jumps to error_capture, which stops the
+        ' clocks.
         If sClock = "Time" Then
             If Mid(tempTime, 7, 2) = "59" Then
                 If Mid(tempTime, 4, 2) = "59" Then
@@ -358,7 +359,7 @@ L0:
             txtTimer.Text = tempTimer
         End If
         Exit Sub
-L0:
+error_capture:
         sClock = "Stop"
         txtTime.Enabled = True
         txtTimer.Enabled = True
@@ -366,7 +367,7 @@ L0:
     End Sub
 
     Private Function sTime() As String
-        On Error GoTo L0
+        On Error GoTo error_capture
         Dim iHour As Integer
         Dim iMin As Integer
         ' This gives the minute in progress: "01:05:30" gives 60 + 5 + 1 = 66, written as
@@ -374,7 +375,7 @@ L0:
         iHour = Mid(tempTime, 1, 2)
         iMin = Mid(tempTime, 4, 2) + 1
         Return CStr(iHour * 60 + iMin) & "':"
-L0:
+error_capture:
         sClock = "Stop"
         txtTime.Enabled = True
         txtTimer.Enabled = True
@@ -698,7 +699,7 @@ L0:
 
         Dim write As XmlTextWriter = Nothing
         'This sub writes the match data to an XML file.
-        On Error GoTo L0
+        On Error GoTo error_capture
 
         write = New XmlTextWriter(sFile, Nothing)
 
@@ -753,8 +754,8 @@ L0:
 
         'Verification that the XML file is well-formed.
         Dim doc As XmlDocument = New XmlDocument
-        ' Reloading the written file checks that it is well-formed. A parse error goes to L0
-        ' and shows the invalid-file message.
+        ' Reloading the written file checks that it is well-formed. A parse error goes to
+        ' error_capture and shows the invalid-file message.
         doc.PreserveWhitespace = True
         doc.Load(sFile)
 
@@ -763,7 +764,7 @@ L0:
             MessageBox.Show("File Saved", "Save", MessageBoxButtons.OK, MessageBoxIcon.Asterisk, MessageBoxDefaultButton.Button1)
         End If
         Exit Sub
-L0:
+error_capture:
         If write IsNot Nothing Then write.Close()
         InvalidFileMessage()
     End Sub
@@ -777,7 +778,7 @@ L0:
     Private Sub WriteReportFile()
         Dim SR As StreamWriter
 
-        On Error GoTo L0
+        On Error GoTo error_capture
         SR = New StreamWriter(txtReportFile.Text)
 
         ' "Web" wraps the report in a minimal XHTML page with the escaped text inside pre so its
@@ -801,7 +802,7 @@ L0:
         txtExport.Text = ""
         MessageBox.Show("Export Successful", "Export", MessageBoxButtons.OK, MessageBoxIcon.Asterisk, MessageBoxDefaultButton.Button1)
         Exit Sub
-L0:
+error_capture:
         txtExport.Text = ""
         InvalidFileMessage()
     End Sub
