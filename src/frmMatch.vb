@@ -71,10 +71,8 @@ Partial Public Class frmMatch
     Private sAway As String
 
     Private Function GetAppPath() As String
-        Dim sAppPath As String
         ' Match.xsd and Click.wav are looked for in the folder of the calling assembly.
-        sAppPath = Path.GetDirectoryName(System.Reflection.Assembly.GetCallingAssembly().Location)
-        Return sAppPath
+        Return Path.GetDirectoryName(System.Reflection.Assembly.GetCallingAssembly().Location)
     End Function
 
     Private Sub frmMatch_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
@@ -149,8 +147,8 @@ error_capture:
         ' pairs come out as "name & name".
         txtTemp.DataBindings.Add(New Binding("Text", tblMatch, "Format"))
         If txtTemp.Text = "Doubles" Then
-            txtHome1.Top = "72"
-            txtAway1.Top = "72"
+            txtHome1.Top = 72
+            txtAway1.Top = 72
             txtHome2.Visible = True
             txtAway2.Visible = True
             txtHome2.DataBindings.Add(New Binding("Text", tblMatch, "Home2"))
@@ -158,8 +156,8 @@ error_capture:
             sHome = txtHome1.Text & " & " & txtHome2.Text
             sAway = txtAway1.Text & " & " & txtAway2.Text
         Else
-            txtHome1.Top = "80"
-            txtAway1.Top = "80"
+            txtHome1.Top = 80
+            txtAway1.Top = 80
             txtHome2.Visible = False
             txtAway2.Visible = False
             sHome = txtHome1.Text
